@@ -334,10 +334,10 @@ Public Enum F61XX_DEVICE As Byte
     F6121 = 0
     F6122 = 1
     F6123 = 2
-    F6202 = 4
-    F6212 = 8
-    F6222 = 16
-    UNKNOWN = 16
+    F6202 = 3
+    F6212 = 4
+    F6222 = 5
+    UNKNOWN = 5
 End Enum
 Public Enum F61XX_RF_LOAD As Byte
     ''' <summary>

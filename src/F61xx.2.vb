@@ -24,7 +24,7 @@ Partial Public Class F61xx
         ' The FT2232H is a dual-channel device, which is why the same model appears in both
         ' configurations.
         desiredBestConfig.FT_MODEL = FTD2XX.FTDI.FT_DEVICE.FT_DEVICE_2232H
-        desiredBestConfig.FT_DESCRIPTION = IDTftdi.FT_IDT_DESCRIPTION.DUAL_RS232_HS_A
+        desiredBestConfig.FT_DESCRIPTION = IDTftdi.FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_A
         desiredBestConfig.FT_SPECIFY_SERIAL_NUMBER = False
         ' Matching is done by product description only. Serial-number matching is switched off, so
         ' FT_DESIRED_SERIAL is left empty.
@@ -33,7 +33,7 @@ Partial Public Class F61xx
 
         desiredBeam2Config.FT_MODEL = FTD2XX.FTDI.FT_DEVICE.FT_DEVICE_2232H
         ' Channel B of the same part; everything else mirrors desiredBestConfig.
-        desiredBeam2Config.FT_DESCRIPTION = IDTftdi.FT_IDT_DESCRIPTION.DUAL_RS232_HS_B
+        desiredBeam2Config.FT_DESCRIPTION = IDTftdi.FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_B
         desiredBeam2Config.FT_SPECIFY_SERIAL_NUMBER = False
         desiredBeam2Config.FT_SPECIFY_PRODUCT_DESCRIPTION = True
         desiredBeam2Config.FT_DESIRED_SERIAL = ""
@@ -55,29 +55,9 @@ Partial Public Class F61xx
     ' Private And Public Objects And properties:
     Protected IDT_fileVersion As String
     Protected ftdi_library As Version
-    Protected id As IDTftdi  ' Declare an object to our class, we can create more than 1 object of our class
     Protected BestIdt As IDTftdi ' Declare an object to our class, we can create more than 1 object of our class
     Protected Beam2Idt As IDTftdi ' Declare an object to our class, we can create more than 1 object of our class
 
-    Public Property IsOpen As Boolean = False   ' device is open
-    Private HasValidDriverHandle As Boolean = True      ' We should not call SPI unlsse we have a valid driver handle
-
-    ''' <summary>
-    ''' GPIO bit positions within one byte (0..7). Control pins use even bits 0, 2 and 4. LNA
-    ''' enables use odd bits 7, 5, 3 and 1, so no two names share a bit. As a mask, bit 5 (LNA2) is
-    ''' &amp;H20 and bit 7 (LNA1) is &amp;H80.
-    ''' </summary>
-    Private MODE_GPIO_BIT_NUMBER As Integer = 4                       ' set MODE ON in Zero State
-    Private TRIGGER_GPIO_BIT_NUMBER As Integer = 2                    ' set TRIGGER ON in Zero State
-    Private RESET_GPIO_BIT_NUMBER As Integer = 0
-    ''' <summary>
-    ''' LNA enable pins run in reverse order, LNA1 at bit 7 down to LNA4 at bit 1. A changed
-    ''' position must stay unique and within 0..7.
-    ''' </summary>
-    Private GPIO_LNA1_ENABLE_BIT_NUMBER As Integer = 7
-    Private GPIO_LNA2_ENABLE_BIT_NUMBER As Integer = 5
-    Private GPIO_LNA3_ENABLE_BIT_NUMBER As Integer = 3
-    Private GPIO_LNA4_ENABLE_BIT_NUMBER As Integer = 1
 
 #Region "Constructor and fields."
 #End Region
@@ -332,28 +312,10 @@ Partial Public Class F61xx
     ' DEVICE SINGLE-PARAMETER REGISTERS FIELDS (UPDATED BY USER INPUT):
     ' All init. settings for all devices are the same.
     ''' <summary>
-    ''' Starts at 1 rather than 0. It is also a settings-file field (MODE_GPIO), so a loaded file
-    ''' can replace this start value.
-    ''' </summary>
-    Protected pvt_MODE_GPIO As UInt16 = 1                                   ' this is what we are going to write on GPIO
-    ''' <summary>
     ''' Has no initializer, so it reads 0 until something assigns it.
     ''' </summary>
     Protected pvt_MODE_BEAM1_DEFAULT As UInt16                              ' save original byte starting mode value
     Protected pvt_GPIO_setter As Byte                                       ' return value from GPIO set function
-    ''' <summary>
-    ''' The LNA enable values are UInt32 while the register fields are UInt16. All four start at 0
-    ''' and are saved as LNA1..LNA4_ENABLE_GPIO in the settings-file list.
-    ''' </summary>
-    Protected pvt_LNA1_ENABLE_GPIO As UInt32 = 0                            ' LNAx_ENABLE_GPIO = 0 means selected 1 GND, = 1 means selected 3.3V
-    Protected pvt_LNA2_ENABLE_GPIO As UInt32 = 0                            ' LNAx_ENABLE_GPIO = 0 means selected 2 GND, = 1 means selected 3.3V
-    Protected pvt_LNA3_ENABLE_GPIO As UInt32 = 0                            ' LNAx_ENABLE_GPIO = 0 means selected 3 GND, = 1 means selected 3.3V
-    Protected pvt_LNA4_ENABLE_GPIO As UInt32 = 0                            ' LNAx_ENABLE_GPIO = 0 means selected 4 GND, = 1 means selected 3.3V
-
-
-    ' SINGLE-PARAMETER REGISTERS SPI-SPECIFIC FIELDS:
-    Protected chipAddress As Integer = 0
-
 #End Region
 
     ' Settings file fields names:

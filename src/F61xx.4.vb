@@ -25,32 +25,40 @@ Partial Public Class F61xx
             ' falls through to the generic message.
             If ex.Message.StartsWith("Failed to load FTD2XX.DLL") Then
                 MessageBox.Show(ex.Message & vbCrLf & "Please insure the FTDI Drivers have been installed and the ZALNORIA adapter is plugged in to the USB port." & vbCrLf & "For help installing the drivers, please click on the Help menu then select Install Drivers.")
-                HasValidDriverHandle = False
+                _HasValidDriverHandle = False
             ElseIf ex.Message.StartsWith("Failed to load function") Then
                 MessageBox.Show("There is a versioning issue with the FTDI driver and this application." & vbCrLf &
                                 "Please contact ZALNORIA with the following error information:" &
                                 vbCrLf & ex.Message)
-                HasValidDriverHandle = False
+                _HasValidDriverHandle = False
             Else
                 MessageBox.Show("Please contact ZALNORIA with the following error information:" &
                 vbCrLf & ex.Message)
-                HasValidDriverHandle = False
+                _HasValidDriverHandle = False
             End If
         End Try
         ' Failures are reported by message box and HasValidDriverHandle, not by an exception.
         ' Callers must check the flag before using the interfaces.
         If HasValidDriverHandle Then
-            calculateGpioDefaultIdleValues()
-            IoInterface.FT_MPSSE_HIGH_BUS_IDLE_VALUE = PORT_C_IDLE_VALUE
-            IoInterface.FT_MPSSE_HIGH_BUS_IDLE_DIR = DEFAULT_FT_MPSSE_HIGH_BUS_IDLE_DIR
-            IoInterface.FT_MPSSE_LOW_BUS_IDLE_VALUE = PORT_D_IDLE_VALUE
-            IoInterface.FT_MPSSE_LOW_BUS_IDLE_DIR = (&HFB)
-
-            IoInterfaceLevShift.FT_MPSSE_HIGH_BUS_IDLE_VALUE = DEFAULT_FT_MPSSE_LEV_SHIFT_HIGH_BUS_IDLE_VALUE
-            IoInterfaceLevShift.FT_MPSSE_HIGH_BUS_IDLE_DIR = DEFAULT_FT_MPSSE_LEV_SHIFT_HIGH_BUS_IDLE_DIR
-            IoInterfaceLevShift.FT_MPSSE_LOW_BUS_IDLE_VALUE = &HFB
-            IoInterfaceLevShift.FT_MPSSE_LOW_BUS_IDLE_DIR = &HFF
+            SetGpioIdleValues()
         End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Gives both interfaces the idle levels of this class's GPIO lines.
+    ''' </summary>
+    Private Sub SetGpioIdleValues()
+        calculateGpioDefaultIdleValues()
+        IoInterface.FT_MPSSE_HIGH_BUS_IDLE_VALUE = PORT_C_IDLE_VALUE
+        IoInterface.FT_MPSSE_HIGH_BUS_IDLE_DIR = DEFAULT_FT_MPSSE_HIGH_BUS_IDLE_DIR
+        IoInterface.FT_MPSSE_LOW_BUS_IDLE_VALUE = PORT_D_IDLE_VALUE
+        IoInterface.FT_MPSSE_LOW_BUS_IDLE_DIR = (&HFB)
+
+        IoInterfaceLevShift.FT_MPSSE_HIGH_BUS_IDLE_VALUE = DEFAULT_FT_MPSSE_LEV_SHIFT_HIGH_BUS_IDLE_VALUE
+        IoInterfaceLevShift.FT_MPSSE_HIGH_BUS_IDLE_DIR = DEFAULT_FT_MPSSE_LEV_SHIFT_HIGH_BUS_IDLE_DIR
+        IoInterfaceLevShift.FT_MPSSE_LOW_BUS_IDLE_VALUE = &HFB
+        IoInterfaceLevShift.FT_MPSSE_LOW_BUS_IDLE_DIR = &HFF
 
     End Sub
 

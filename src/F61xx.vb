@@ -7,7 +7,7 @@ Partial Public Class F61xx
     ''' </summary>
     Private DEVICES() As DeviceOptions
 
-    Private _MODE_GPIO_BIT_NUMBER As Byte
+    Private _MODE_GPIO_BIT_NUMBER As Byte = 4
     ''' <summary>
     ''' These are GPIO pin bit numbers for the mode, trigger and reset lines. They are private with
     ''' setters, so only this class can reassign a pin. As Bytes they accept 0 to 255 with no range
@@ -22,7 +22,7 @@ Partial Public Class F61xx
         End Set
     End Property
 
-    Private _TRIGGER_GPIO_BIT_NUMBER As Byte
+    Private _TRIGGER_GPIO_BIT_NUMBER As Byte = 2
     Private Property TRIGGER_GPIO_BIT_NUMBER As Byte
         Get
             Return Me._TRIGGER_GPIO_BIT_NUMBER
@@ -32,7 +32,7 @@ Partial Public Class F61xx
         End Set
     End Property
 
-    Private _RESET_GPIO_BIT_NUMBER As Byte
+    Private _RESET_GPIO_BIT_NUMBER As Byte = 0
     Private Property RESET_GPIO_BIT_NUMBER As Byte
         Get
             Return Me._RESET_GPIO_BIT_NUMBER
@@ -46,7 +46,7 @@ Partial Public Class F61xx
     ''' There is one enable bit per LNA, numbered 1 to 4, the same range as the REG_LNA_IREF
     ''' registers.
     ''' </summary>
-    Private _GPIO_LNA1_ENABLE_BIT_NUMBER As Byte
+    Private _GPIO_LNA1_ENABLE_BIT_NUMBER As Byte = 7
     Private Property GPIO_LNA1_ENABLE_BIT_NUMBER As Byte
         Get
             Return Me._GPIO_LNA1_ENABLE_BIT_NUMBER
@@ -56,7 +56,7 @@ Partial Public Class F61xx
         End Set
     End Property
 
-    Private _GPIO_LNA2_ENABLE_BIT_NUMBER As Byte
+    Private _GPIO_LNA2_ENABLE_BIT_NUMBER As Byte = 5
     Private Property GPIO_LNA2_ENABLE_BIT_NUMBER As Byte
         Get
             Return Me._GPIO_LNA2_ENABLE_BIT_NUMBER
@@ -66,7 +66,7 @@ Partial Public Class F61xx
         End Set
     End Property
 
-    Private _GPIO_LNA3_ENABLE_BIT_NUMBER As Byte
+    Private _GPIO_LNA3_ENABLE_BIT_NUMBER As Byte = 3
     Private Property GPIO_LNA3_ENABLE_BIT_NUMBER As Byte
         Get
             Return Me._GPIO_LNA3_ENABLE_BIT_NUMBER
@@ -76,7 +76,7 @@ Partial Public Class F61xx
         End Set
     End Property
 
-    Private _GPIO_LNA4_ENABLE_BIT_NUMBER As Byte
+    Private _GPIO_LNA4_ENABLE_BIT_NUMBER As Byte = 1
     Private Property GPIO_LNA4_ENABLE_BIT_NUMBER As Byte
         Get
             Return Me._GPIO_LNA4_ENABLE_BIT_NUMBER
@@ -805,7 +805,7 @@ Partial Public Class F61xx
         End Set
     End Property
 
-    Private _chipSelect As FtdiMpsseSpi.ChipSelect
+    Private _chipSelect As FtdiMpsseSpi.ChipSelect = FtdiMpsseSpi.ChipSelect.Cs0
     ''' <summary>
     ''' Selects which chip-select line of the SPI adapter addresses the chip. The value is stored as
     ''' given.
@@ -833,7 +833,7 @@ Partial Public Class F61xx
         ' stays Nothing.
         ReDim DEVICES(5)
 
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6121) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6121) = New DeviceOptions With {
         .MASK_VER = 1,
         .CHIP_ID = 1,
         .TX_RX_TRX = 1,
@@ -843,7 +843,7 @@ Partial Public Class F61xx
         .DEVICE_TYPE = F61XX_DEVICE.F6121
         }
 
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6121) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6121) = New DeviceOptions With {
 .MASK_VER = 1,
 .CHIP_ID = 1,
 .TX_RX_TRX = 1,
@@ -855,7 +855,7 @@ Partial Public Class F61xx
         ' F6122, F6212 and F6222 hold identical MASK_VER, CHIP_ID, TX_RX_TRX, NUM_CHANNELS, MODE
         ' and FREQ_BAND values. Only DEVICE_TYPE tells them apart, so a match on the other fields
         ' alone cannot choose between these three.
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6122) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6122) = New DeviceOptions With {
 .MASK_VER = 1,
 .CHIP_ID = 1,
 .TX_RX_TRX = 1,
@@ -866,7 +866,7 @@ Partial Public Class F61xx
 }
         ' F6121, F6122 and F6123 agree field for field except FREQ_BAND, which runs 1, 2, 3 across
         ' them.
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6123) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6123) = New DeviceOptions With {
 .MASK_VER = 1,
 .CHIP_ID = 1,
 .TX_RX_TRX = 1,
@@ -877,7 +877,7 @@ Partial Public Class F61xx
 }
         ' This is the only entry with CHIP_ID 0 and MODE 0. Apart from those two fields it matches
         ' F6212, so CHIP_ID or MODE is what separates the pair.
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6202) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6202) = New DeviceOptions With {
 .MASK_VER = 1,
 .CHIP_ID = 0,
 .TX_RX_TRX = 1,
@@ -886,7 +886,7 @@ Partial Public Class F61xx
 .FREQ_BAND = 2,
 .DEVICE_TYPE = F61XX_DEVICE.F6202
 }
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6212) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6212) = New DeviceOptions With {
 .MASK_VER = 1,
 .CHIP_ID = 1,
 .TX_RX_TRX = 1,
@@ -895,7 +895,7 @@ Partial Public Class F61xx
 .FREQ_BAND = 2,
 .DEVICE_TYPE = F61XX_DEVICE.F6212
 }
-        Me.DEVICES(F61xx.F61XX_DEVICE.F6222) = New DeviceOptions With {
+        Me.DEVICES(F61XX_DEVICE.F6222) = New DeviceOptions With {
 .MASK_VER = 1,
 .CHIP_ID = 1,
 .TX_RX_TRX = 1,

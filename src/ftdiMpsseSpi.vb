@@ -327,7 +327,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ' Repeated SET_BITS_LOW writes of the same value add command time between CS going low and
         ' the first clock.
         For leftover = 1 To CHIP_SELECT_LOW_REPEAT_COUNT
-            transmitBuffer(i) = SET_BITS_LOW
+            transmitBuffer(i) = FT_MPSSE_SET_GPIO_LOW_COMMAND
             i += 1
             transmitBuffer(i) = csActiveValue
             i += 1
@@ -352,7 +352,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
             ' CS stays asserted for five more commands after the data, so the last clock completes
             ' before CS rises in the triple below.
             For leftover = 1 To CHIP_SELECT_HIGH_REPEAT_COUNT
-                transmitBuffer(i) = SET_BITS_LOW
+                transmitBuffer(i) = FT_MPSSE_SET_GPIO_LOW_COMMAND
                 i += 1
                 transmitBuffer(i) = csActiveValue
                 i += 1
@@ -360,7 +360,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 i += 1
             Next
             'Set the lower 4 bits of the gpio low in an intermediate state during a byte write to the Cs0-Cs3 bits
-            transmitBuffer(i) = SET_BITS_LOW
+            transmitBuffer(i) = FT_MPSSE_SET_GPIO_LOW_COMMAND
             i += 1
             transmitBuffer(i) = csInactiveValue
             i += 1
@@ -369,7 +369,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         End If
         ' SEND_IMMEDIATE goes last so the chip returns the read bytes at once instead of waiting
         ' for the latency timer.
-        transmitBuffer(i) = SEND_IMMEDIATE  'I do not send this flush until all of the commands are written to the device in one Write command
+        transmitBuffer(i) = FT_MPSSE_FLUSH_COMMAND  'I do not send this flush until all of the commands are written to the device in one Write command
         'If the RX buffer has characters in it, read them out.
         lengthToRead = 0
         ' Bytes left from an earlier call are flushed so the count checks below only see this
@@ -444,7 +444,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         End If
         i = 0
         For leftover = 1 To CHIP_SELECT_LOW_REPEAT_COUNT
-            transmitBuffer(i) = SET_BITS_LOW
+            transmitBuffer(i) = FT_MPSSE_SET_GPIO_LOW_COMMAND
             i += 1
             transmitBuffer(i) = csActiveValue
             i += 1
@@ -466,7 +466,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         'Now set the chip select inactive high again so the clock stops as close to the inactive state as possible
         If writeEndChipSelect Then
             For leftover = 1 To CHIP_SELECT_HIGH_REPEAT_COUNT
-                transmitBuffer(i) = SET_BITS_LOW
+                transmitBuffer(i) = FT_MPSSE_SET_GPIO_LOW_COMMAND
                 i += 1
                 transmitBuffer(i) = csActiveValue
                 i += 1
@@ -474,14 +474,14 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 i += 1
             Next
             'Set the lower 4 bits of the gpio low in an intermediate state during a byte write to the Cs0-Cs3 bits
-            transmitBuffer(i) = SET_BITS_LOW
+            transmitBuffer(i) = FT_MPSSE_SET_GPIO_LOW_COMMAND
             i += 1
             transmitBuffer(i) = csInactiveValue
             i += 1
             transmitBuffer(i) = FT_MPSSE_LOW_BUS_IDLE_DIR  'SPI_CLK, SPI_MOSI and CS_H1 are configured as outputs.  The rest are inputs 11110000=&HF0
             i += 1
         End If
-        transmitBuffer(i) = SEND_IMMEDIATE  'I do not send this flush until all of the commands are written to the device in one Write command
+        transmitBuffer(i) = FT_MPSSE_FLUSH_COMMAND  'I do not send this flush until all of the commands are written to the device in one Write command
         'If the RX buffer has characters in it, read them out.
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
@@ -531,13 +531,13 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ' Four bytes: SET_BITS_LOW, value, direction and SEND_IMMEDIATE.
         ReDim transmitBuffer(3)
         Dim cnt As Integer = 0
-        transmitBuffer(cnt) = SET_BITS_LOW
+        transmitBuffer(cnt) = FT_MPSSE_SET_GPIO_LOW_COMMAND
         cnt += 1
         transmitBuffer(cnt) = csInactiveValue
         cnt += 1
         transmitBuffer(cnt) = FT_MPSSE_LOW_BUS_IDLE_DIR  'SPI_CLK, SPI_MOSI and CS_H1 are configured as outputs.  The rest are inputs 11110000=&HF0
         cnt += 1
-        transmitBuffer(cnt) = SEND_IMMEDIATE
+        transmitBuffer(cnt) = FT_MPSSE_FLUSH_COMMAND
 
         recvdLength = 0
         GetNumberRxBytesAvailable(recvdLength)
@@ -575,7 +575,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         Dim rdMask As Byte = &H0
         Dim retVal As ReadCmdMask
         ' The buffer-enable pin is on the AC (high) bus, so its command is always SET_BITS_HIGH.
-        retVal.rdCmd = SET_BITS_HIGH
+        retVal.rdCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
         If readBitNumber = SpiReadBufferBit.AC0 Then
             rdMask = SpiReadBufferBit.AC0
         ElseIf readBitNumber = SpiReadBufferBit.AC1 Then
@@ -615,49 +615,49 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         Select Case True
             Case chipSelectValue = ChipSelect.Cs0
                 localChipSelect = ChipSelect.Cs0
-                retVal.csCmd = SET_BITS_LOW
+                retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND
             Case chipSelectValue = ChipSelect.Cs1
                 localChipSelect = ChipSelect.Cs1
-                retVal.csCmd = SET_BITS_LOW
+                retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND
             Case chipSelectValue = ChipSelect.Cs2
                 localChipSelect = ChipSelect.Cs2
-                retVal.csCmd = SET_BITS_LOW
+                retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND
             Case chipSelectValue = ChipSelect.Cs3
                 localChipSelect = ChipSelect.Cs3
-                retVal.csCmd = SET_BITS_LOW
+                retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND
             Case chipSelectValue = ChipSelect.Cs4
                 localChipSelect = ChipSelect.Cs4
-                retVal.csCmd = SET_BITS_LOW
+                retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND
 
             Case chipSelectValue = ChipSelect.AC0
                 localChipSelect = ChipSelect.AC0
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.AC1
                 localChipSelect = ChipSelect.AC1
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.AC2
                 localChipSelect = ChipSelect.AC2
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.Cs0
                 localChipSelect = ChipSelect.Cs0
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.Cs1
                 localChipSelect = ChipSelect.Cs1
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.Cs2
                 localChipSelect = ChipSelect.Cs2
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.Cs3
                 localChipSelect = ChipSelect.Cs3
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case chipSelectValue = ChipSelect.Cs4
                 localChipSelect = ChipSelect.Cs4
-                retVal.csCmd = SET_BITS_HIGH
+                retVal.csCmd = FT_MPSSE_SET_GPIO_HIGH_COMMAND
             Case Else
                 localChipSelect = ChipSelect.Cs0
-                retVal.csCmd = SET_BITS_LOW
+                retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND
         End Select
-        If retVal.csCmd = SET_BITS_LOW Then
+        If retVal.csCmd = FT_MPSSE_SET_GPIO_LOW_COMMAND Then
             ' Unlike WriteSpiBytes, the inactive value forces the pin bit high whatever its idle
             ' level. Cs0 with idle &HF8 gives active &HF0 and inactive &HF8.
             retVal.csActive = FT_MPSSE_LOW_BUS_IDLE_VALUE And Not CByte(localChipSelect)
@@ -809,7 +809,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
             transmitBuffer(i) = rdIdleDir
             i += 1
         End If
-        transmitBuffer(i) = SEND_IMMEDIATE  'I do not send this flush until all of the commands are written to the device in one Write command
+        transmitBuffer(i) = FT_MPSSE_FLUSH_COMMAND  'I do not send this flush until all of the commands are written to the device in one Write command
         'If the RX buffer has characters in it, read them out.
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
