@@ -1,4 +1,3 @@
-Imports Xunit
 Imports ChipSelect = F61XX_DLL.FtdiMpsseSpi.ChipSelect
 Imports Description = F61XX_DLL.IDTftdi.FT_ZALNORIA_DESCRIPTION
 

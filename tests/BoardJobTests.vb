@@ -1,4 +1,3 @@
-Imports Xunit
 Imports Description = F61XX_DLL.IDTftdi.FT_ZALNORIA_DESCRIPTION
 
 ''' <summary>Jobs 2, 3 and 5 to 12 through F61xx, against the emulated board.</summary>

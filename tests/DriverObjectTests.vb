@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Xml.Linq
-Imports Xunit
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>Jobs 1, 4, 13 and 14: the driver object, its variants, settings files and fields by name.</summary>
