@@ -18,7 +18,7 @@ Module Program
 
         beamformer.READBACK_EVERY_WRITE = True
         Dim programmed As List(Of KeyValuePair(Of String, UInt16)) = beamformer.ProgramDeviceDefaults()
-        Console.WriteLine("Programmed {0} fields, e.g. {1} = {2}", programmed.Count, programmed(1).Key, programmed(1).Value)
+        Console.WriteLine("Programmed {0} registers, the first {1} = {2}", programmed.Where(Function(entry) entry.Key = "REGISTER").Count(), programmed(1).Key, programmed(1).Value)
 
         beamformer.VGA_SET_3 = 21
         Console.WriteLine("VGA_SET_3 read back: {0}", beamformer.VGA_SET_3)

@@ -108,9 +108,8 @@ Namespace FTD2XX
         End Function
 
         Public Function GetTxBytesWaiting(ByRef txQueue As UInt32) As FT_STATUS
-            If Not IsOpen Then Return FT_STATUS.FT_DEVICE_NOT_OPENED
             txQueue = 0
-            Return FT_STATUS.FT_OK
+            Return OpenStatus
         End Function
 
         Public Function ResetDevice() As FT_STATUS
@@ -121,20 +120,26 @@ Namespace FTD2XX
 
         ' The settings below change nothing on the emulated board; like the driver, they fail only
         ' on a channel that is not open.
+        Private ReadOnly Property OpenStatus As FT_STATUS
+            Get
+                Return If(IsOpen, FT_STATUS.FT_OK, FT_STATUS.FT_DEVICE_NOT_OPENED)
+            End Get
+        End Property
+
         Public Function SetBitMode(ByVal mask As Byte, ByVal bitMode As Byte) As FT_STATUS
-            Return If(IsOpen, FT_STATUS.FT_OK, FT_STATUS.FT_DEVICE_NOT_OPENED)
+            Return OpenStatus
         End Function
 
         Public Function SetLatency(ByVal latency As Byte) As FT_STATUS
-            Return If(IsOpen, FT_STATUS.FT_OK, FT_STATUS.FT_DEVICE_NOT_OPENED)
+            Return OpenStatus
         End Function
 
         Public Function SetFlowControl(ByVal flowControl As UInt16, ByVal xon As Byte, ByVal xoff As Byte) As FT_STATUS
-            Return If(IsOpen, FT_STATUS.FT_OK, FT_STATUS.FT_DEVICE_NOT_OPENED)
+            Return OpenStatus
         End Function
 
         Public Function SetTimeouts(ByVal readTimeout As UInt32, ByVal writeTimeout As UInt32) As FT_STATUS
-            Return If(IsOpen, FT_STATUS.FT_OK, FT_STATUS.FT_DEVICE_NOT_OPENED)
+            Return OpenStatus
         End Function
     End Class
 
