@@ -108,7 +108,7 @@ Namespace FTD2XX
         End Function
 
         Public Function GetTxBytesWaiting(ByRef txQueue As UInt32) As FT_STATUS
-            txQueue = 0
+            If IsOpen Then txQueue = 0
             Return OpenStatus
         End Function
 
