@@ -261,6 +261,9 @@ Public Class IDTftdi
         For Each ftDeviceSingle In ftdiDeviceList
             If (ftDeviceSingle.Type = FT_MODEL) Then
                 foundModel = True
+                ' Description and serial are matched on this node alone.
+                foundDescr = False
+                foundSerialNumber = False
 
                 ' Look for default names
                 ' Search for full or partial match, but avoid world of pain with unicode character '-' - search for "B" instead of "FT2232H-B"
@@ -402,12 +405,15 @@ Public Class IDTftdi
                     If (FT_DESCRIPTION = FT_ZALNORIA_DESCRIPTION.AUTOMATIC) Then
                         foundDescr = True
                     Else
-                        ' Only AUTOMATIC, FT2232H_MINIMODULE_A and the two DUAL_RS232_HS values
-                        ' are handled here. Any other description skips every node, and the result
-                        ' is an empty array.
+                        ' A description that is no single known value (UNDEFINED or a
+                        ' combination) skips every node, and the result is an empty array.
                         Select Case (FT_DESCRIPTION)
                             Case FT_ZALNORIA_DESCRIPTION.FT2232H_MINIMODULE_A
                                 If (String.Compare(singleDevice.Description, "FT2232H MINIMODULE A", True) = 0) Then
+                                    foundDescr = True
+                                End If
+                            Case FT_ZALNORIA_DESCRIPTION.FT2232H_MINIMODULE_B
+                                If (String.Compare(singleDevice.Description, "FT2232H MINIMODULE B", True) = 0) Then
                                     foundDescr = True
                                 End If
                             Case FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_A
@@ -416,6 +422,14 @@ Public Class IDTftdi
                                 End If
                             Case FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_B
                                 If (String.Compare(singleDevice.Description, "DUAL RS232-HS B", True) = 0) Then
+                                    foundDescr = True
+                                End If
+                            Case FT_ZALNORIA_DESCRIPTION.DUAL_RS232_A
+                                If (String.Compare(singleDevice.Description, "DUAL RS232 A", True) = 0) Then
+                                    foundDescr = True
+                                End If
+                            Case FT_ZALNORIA_DESCRIPTION.DUAL_RS232_B
+                                If (String.Compare(singleDevice.Description, "DUAL RS232 B", True) = 0) Then
                                     foundDescr = True
                                 End If
                             Case Else
@@ -430,7 +444,7 @@ Public Class IDTftdi
                     End If
                     If (foundModel AndAlso foundDescr AndAlso notOpen) Then
                         ' store it's details in the array
-                        Dim serialString As String = singleDevice.SerialNumber.Substring(0, 8)
+                        Dim serialString As String = singleDevice.SerialNumber.Substring(0, Math.Min(8, singleDevice.SerialNumber.Length))
 
                         ' Make sure the serial number is not already in the list
                         Dim serialFound As Boolean = False
@@ -509,13 +523,14 @@ Public Class IDTftdi
         End If
         Dim numTries As Integer = 0
         Try
-            ' Makes up to three attempts. An exception from Write ends the attempts and is
-            ' swallowed, and the status stored last decides whether the method throws.
+            ' Makes up to three attempts. An exception from Write ends the attempts and is passed
+            ' on; otherwise the status stored last decides whether the method throws.
             For numTries = 1 To 3
                 ftStatus = Write(writeData, byteCount, bytesSent)
                 If ftStatus = FT.FT_STATUS.FT_OK Then Exit For
             Next
         Catch ex As Exception
+            Throw New Exception("IDTftdi.vb Call to FTD2XX_NET.Write failed: " & ex.Message, ex)
         End Try
         If ftStatus <> FT.FT_STATUS.FT_OK Then
             Throw New Exception("IDTftdi.vb Call to FTD2XX_NET.Write returned error " & ftStatus.ToString())
@@ -534,9 +549,8 @@ Public Class IDTftdi
         Dim readBuffer(bytesToRead - 1) As Byte
 
 
-        ' The loop test uses bytesReceived, which holds only the count from the most recent Read,
-        ' while completeByteCount keeps the running total that the final check uses.
-        Do While ((bytesReceived < bytesToRead) AndAlso (Not timeout))
+        ' completeByteCount keeps the running total of the chunks read so far.
+        Do While ((completeByteCount < bytesToRead) AndAlso (Not timeout))
             'Give other threads an opportunity to run before polling for the queue status
             Thread.Sleep(0)
             GetNumberRxBytesAvailable(bytesAvailable)
@@ -546,15 +560,17 @@ Public Class IDTftdi
             If (bytesAvailable > 0) Then
 
                 bytesReceived = 0   ' Clear bytesReceived to avoid runtime error in D2XX
-                ' Every Read fills readBuffer from index 0, so the returned array holds the bytes
-                ' of the last read, not earlier chunks joined together.
-                ftStatus = Read(readBuffer, bytesAvailable, bytesReceived)
+                ' Each chunk is read into its own buffer, sized to the bytes still missing, and
+                ' copied in after the chunks before it.
+                Dim chunkBuffer(bytesToRead - completeByteCount - 1) As Byte
+                ftStatus = Read(chunkBuffer, bytesAvailable, bytesReceived)
                 If ftStatus <> FT.FT_STATUS.FT_OK Then
                     Throw New Exception("IDTftdi.vb Call to FTD2XX_NET.Read returned error " & ftStatus.ToString())
                 End If
 
                 If (bytesReceived <= bytesToRead) Then
                     ' Record the total number of bytes we've received to make sure we are getting enough
+                    Array.Copy(chunkBuffer, 0, readBuffer, CInt(completeByteCount), CInt(bytesReceived))
                     completeByteCount += bytesReceived
                 End If
 
@@ -739,60 +755,59 @@ Public Class IDTftdi
 
     Public Sub SetMpsseDisableLoopback()
         Dim responseLength As UInt32 = 0
-        ' Two elements here, so two zero bytes follow the opcode: {0x85, 0x00, 0x00, 0x87}.
-        Dim dataArray(1) As Byte
+        ' The opcode takes no data: {0x85, 0x87}.
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_DISABLE_LOOPBACK_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseEnableLoopback()
         Dim responseLength As UInt32 = 0
-        ' Dim dataArray(0) holds one element, so a single zero byte goes between the opcode and
-        ' the flush: {opcode, 0x00, 0x87}. The clock setters below build the same three-byte
-        ' packet.
-        Dim dataArray(0) As Byte
+        ' The opcode takes no data: {opcode, 0x87}. The clock setters below build the same
+        ' two-byte packet.
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_ENABLE_LOOPBACK_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseDisableClockDivideByFive()
         Dim responseLength As UInt32 = 0
-        Dim dataArray(0) As Byte
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_DISABLE_CLOCK_DIVIDE_BY_FIVE_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseEnableClockDivideByFive()
         Dim responseLength As UInt32 = 0
-        Dim dataArray(0) As Byte
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_ENABLE_CLOCK_DIVIDE_BY_FIVE_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseDisableAdaptiveClocking()
         Dim responseLength As UInt32 = 0
-        Dim dataArray(0) As Byte
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_DISABLE_ADAPTIVE_CLOCKING_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseEnableAdaptiveClocking()
         Dim responseLength As UInt32 = 0
-        Dim dataArray(0) As Byte
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_ENABLE_ADAPTIVE_CLOCKING_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseDisableThreePhaseClocking()
         Dim responseLength As UInt32 = 0
-        Dim dataArray(0) As Byte
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_DISABLE_THREE_PHASE_CLOCKING_COMMAND, dataArray, responseLength, responseData)
     End Sub
     Public Sub SetMpsseEnableThreePhaseClocking()
         Dim responseLength As UInt32 = 0
-        Dim dataArray(0) As Byte
+        Dim dataArray(-1) As Byte
         Dim responseData(0) As Byte
 
         SendMpsseCommand(FT_MPSSE_ENABLE_THREE_PHASE_CLOCKING_COMMAND, dataArray, responseLength, responseData)

@@ -77,6 +77,14 @@ Public Class AdapterTests
         Assert.Equal(New Byte() {&HFA, &HAB}, response)
         levelShifter.WriteBytes(New Byte() {&HAA, &H87}, 2UI)
         Assert.Equal(New Byte() {&HFA, &HAA}, levelShifter.ReadData(2UI))
+        ' A reply that arrives in two chunks comes back whole and in order.
+        levelShifter.WriteBytes(New Byte() {&H81}, 1UI)
+        Dim secondChunk As New Thread(Sub()
+                                          SpinWait.SpinUntil(Function() Board.Channels(1).RxQueue.Count = 0)
+                                          Board.Channels(1).Execute(New Byte() {&H83}, 1)
+                                      End Sub)
+        secondChunk.Start()
+        Assert.Equal(New Byte() {2, 1}, levelShifter.ReadData(2UI))
         levelShifter.WriteBytes(New Byte() {&HAA}, 1UI)
         levelShifter.FlushBuffer()
         Dim waiting As UInt32 = 1
