@@ -7,7 +7,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
     Public Const BUFFER_ENABLE_REPEAT_COUNT As UInt32 = 3
     Public Const BUFFER_DISABLE_REPEAT_COUNT As UInt32 = 2
     Public Const MAX_CLOCK_FREQ_MHZ As Double = 30.0
-    Public Const MIN_CLOCK_FREQ_MHZ As Double = 0.00001
+    Public Const MIN_CLOCK_FREQ_MHZ As Double = 60.0 / 131072  ' 60 MHz / (2 * 65536): the largest 16-bit divisor
     Public Const MAX_NUMBER_FTDI_BOARDS As Integer = 32
     ''' <summary>
     ''' Counted for the final CS-inactive triple in the buffer sizes.
@@ -187,15 +187,15 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         'Send a bad command
         SendMpsseCommand(CByte(&HA), tx8, recvdLength, receiveByteBuffer)
         ' A synchronized engine answers an unknown opcode with &HFA followed by that opcode, so
-        ' both probes compare the reply against those two bytes.
-        If receiveByteBuffer.Length = 2 AndAlso receiveByteBuffer(0) <> &HFA AndAlso receiveByteBuffer(1) <> &HA Then
+        ' both probes throw when either reply byte differs.
+        If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> &HFA OrElse receiveByteBuffer(1) <> &HA) Then
             Throw New Exception("ftdiMpsseSpi.vb Error intializing MPSSE engine.")
         End If
         recvdLength = 2
         tx8(0) = &HAB
         'Send a bad command
         SendMpsseCommand(CByte(&HAB), tx8, recvdLength, receiveByteBuffer)
-        If receiveByteBuffer.Length = 2 AndAlso receiveByteBuffer(0) <> &HFA AndAlso receiveByteBuffer(1) <> &HAB Then
+        If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> &HFA OrElse receiveByteBuffer(1) <> &HAB) Then
             Throw New Exception("ftdiMpsseSpi.vb Error intializing MPSSE engine.")
         End If
 
@@ -385,7 +385,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         End If
         ' Up to three attempts are made, each polling for about 20 ms (10 × 2 ms). A count below 3
         ' that differs from lengthToSend resends the whole frame, CS sequence included. Any other
-        ' mismatch throws.
+        ' mismatch, or a short count after the third attempt, throws.
         For leftover = 1 To 3
             WriteBytes(transmitBuffer, CUInt(transmitBuffer.Length))
             For i = 1 To 10
@@ -400,6 +400,9 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 Throw New Exception("ftdiMpsse.vb Bytes in queue does not match desired read length.")
             End If
         Next
+        If lengthToRead <> lengthToSend Then
+            Throw New Exception("ftdiMpsse.vb Bytes in queue does not match desired read length.")
+        End If
         ' The &H31 command clocks one byte in for every byte out, so exactly lengthToSend bytes
         ' are expected. Here they are only drained and discarded.
         ReadData(lengthToSend)
@@ -834,6 +837,9 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 Throw New Exception("ftdiMpsse.vb Bytes in queue does not match desired read length.")
             End If
         Next
+        If lengthToRead <> lengthToSend Then
+            Throw New Exception("ftdiMpsse.vb Bytes in queue does not match desired read length.")
+        End If
         ' The reply holds lengthToSend bytes covering the whole transfer. In buffer mode with
         ' lengthToSend 4 and spiWriteLength 1, byte 0 is captured during the write part and bytes
         ' 1 to 3 after the buffer is enabled.
