@@ -541,8 +541,8 @@ Partial Public Class F61xx
         Dim errorFlag As Boolean
         WriteOffset = 1
         ' Each attempt writes once and then reads back up to twice before writing again, so one
-        ' call makes at most five writes and ten reads. After five failed attempts this overload
-        ' still returns normally, with no exception and no event.
+        ' call makes at most five writes and ten reads. After five failed attempts it throws, as
+        ' the LutEntry overload does.
         Do
             errorFlag = False
             IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, 49)
@@ -577,6 +577,9 @@ Partial Public Class F61xx
             End If
             WriteOffset = WriteOffset + 1
         Loop While WriteOffset <= 5
+        If WriteOffset > 5 AndAlso errorFlag Then
+            Throw New Exception(String.Format("F61xx.vb:  Readback error on lut address {0}.", lutAddress))
+        End If
     End Sub
 
     ''' <summary>

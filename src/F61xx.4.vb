@@ -705,27 +705,26 @@ Partial Public Class F61xx
     End Sub
     Public Sub setModeLine(ByRef state As Boolean)
         IoInterface.SetPortCHighByteBitValue(state, MODE_GPIO_BIT_NUMBER)
-        ' CUShort(True) is 65535 in Visual Basic, not 1, so pvt_MODE holds 65535 after the mode
-        ' line is set high and 0 after it is set low.
-        pvt_MODE = CUShort(state)
+        ' pvt_MODE holds 1 after the mode line is set high and 0 after it is set low.
+        pvt_MODE = If(state, 1US, 0US)
     End Sub
     Public Sub setLna1EnableLine(ByRef state As Boolean)
         IoInterface.SetPortCHighByteBitValue(state, GPIO_LNA1_ENABLE_BIT_NUMBER)
-        pvt_MODE = CUShort(state)
+        pvt_LNA1_ENABLE_GPIO = If(state, 1US, 0US)
     End Sub
 
     Public Sub setLna2EnableLine(ByRef state As Boolean)
         IoInterface.SetPortCHighByteBitValue(state, GPIO_LNA2_ENABLE_BIT_NUMBER)
-        pvt_MODE = CUShort(state)
+        pvt_LNA2_ENABLE_GPIO = If(state, 1US, 0US)
     End Sub
     Public Sub setLna3EnableLine(ByRef state As Boolean)
         IoInterface.SetPortCHighByteBitValue(state, GPIO_LNA3_ENABLE_BIT_NUMBER)
-        pvt_MODE = CUShort(state)
+        pvt_LNA3_ENABLE_GPIO = If(state, 1US, 0US)
     End Sub
 
     Public Sub setLna4EnableLine(ByRef state As Boolean)
         IoInterface.SetPortCHighByteBitValue(state, GPIO_LNA4_ENABLE_BIT_NUMBER)
-        pvt_MODE = CUShort(state)
+        pvt_LNA4_ENABLE_GPIO = If(state, 1US, 0US)
     End Sub
 
     Public Sub setAllGpioLow()

@@ -14,6 +14,8 @@ Public Class BoardJobTests
         Beamformer.close()
         Assert.Equal({"F61EVB01"}, Beamformer.GetSerialNumberArrayConfiguredDeviceType())
         Assert.Equal({"F61EVB01"}, New IDTftdi(Config(Description.DUAL_RS232_HS_B)).GetSerialNumberArrayConfiguredDeviceType())
+        Board.Channels(1) = New FTD2XX.EmulatedChannel("DUAL RS232 B", "F61EVB02B", Nothing)
+        Assert.Equal({"F61EVB02"}, New IDTftdi(Config(Description.DUAL_RS232_B)).GetSerialNumberArrayConfiguredDeviceType())
     End Sub
 
     <Fact>
@@ -89,6 +91,7 @@ Public Class BoardJobTests
         Assert.Equal(5, Chip.Frames.Where(Function(frame) frame(0) >> 5 = 1).Count())
         Assert.Equal(0US, Chip.Registers(2))
         Assert.Throws(Of Exception)(Sub() Beamformer.WriteLutLocal(1, 2, New LutEntry With {.phaseValue = 3}, 5))
+        Assert.Throws(Of Exception)(Sub() Beamformer.WriteLutLocal(1, 2, 3, 0, 0, 0, 5))
     End Sub
 
     <Fact>
@@ -197,10 +200,13 @@ Public Class BoardJobTests
         Assert.Equal(0, Port.HighValue And &H10)
         Beamformer.setModeLine(True)
         Assert.Equal(&H10, Port.HighValue And &H10)
+        Assert.Equal(1US, Beamformer.getClassVariableValue("MODE"))
         Beamformer.SetDevice(F61XX_DEVICE.F6222)
         Beamformer.LNA2_ENABLE_GPIO = 1
         Assert.Equal(1US, Beamformer.LNA2_ENABLE_GPIO)
         Assert.Equal(&H20, Port.HighValue And &H20)
+        Beamformer.setLna3EnableLine(False)            ' the LNA lines leave the mode alone
+        Assert.Equal(1US, Beamformer.getClassVariableValue("MODE"))
         Beamformer.setAllGpioLow()
         Assert.Equal(0, Port.HighValue Or Port.LowValue)
     End Sub
