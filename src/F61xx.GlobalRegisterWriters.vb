@@ -4,9 +4,6 @@ Imports System.ComponentModel
 
 
 
-'''*************************************************************************
-'''         INSERT 
-'''*************************************************************************
 Partial Public Class F61xx
     Implements System.ComponentModel.INotifyPropertyChanged
 
