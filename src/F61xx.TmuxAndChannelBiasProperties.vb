@@ -1,7 +1,7 @@
 Option Strict Off
 Imports System.ComponentModel
 
-Imports IO_Ports
+Imports System.IO.Ports
 
 Partial Public Class F61xx
     Implements INotifyPropertyChanged
