@@ -185,7 +185,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         recvdLength = 2
         ReDim receiveByteBuffer(recvdLength - 1)
         'Send a bad command
-        SendMpsseCommand(CByte(&HA), tx8, recvdLength, receiveByteBuffer)
+        SendMpsseCommand(&HA, tx8, recvdLength, receiveByteBuffer)
         ' A synchronized engine answers an unknown opcode with &HFA followed by that opcode, so
         ' both probes throw when either reply byte differs.
         If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> &HFA OrElse receiveByteBuffer(1) <> &HA) Then
@@ -194,7 +194,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         recvdLength = 2
         tx8(0) = &HAB
         'Send a bad command
-        SendMpsseCommand(CByte(&HAB), tx8, recvdLength, receiveByteBuffer)
+        SendMpsseCommand(&HAB, tx8, recvdLength, receiveByteBuffer)
         If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> &HFA OrElse receiveByteBuffer(1) <> &HAB) Then
             Throw New Exception("ftdiMpsseSpi.vb Error intializing MPSSE engine.")
         End If
@@ -239,7 +239,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         tx(0) = CByte(clockDivisorValue And &HFF)
         tx(1) = CByte(clockDivisorValue >> 8)
         'Send a command to set the SPI clock
-        SendMpsseCommand(CByte(&H86), tx, recvdLength, receiveByteBuffer)
+        SendMpsseCommand(&H86, tx, recvdLength, receiveByteBuffer)
     End Sub
 
     Public Sub GetPortCHighBitValue(ByRef value As Boolean, ByRef bit As Byte)
@@ -255,7 +255,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
     Public Sub GetPortDLowBitValue(ByRef value As Boolean, ByRef bit As Byte)
         Dim LowByteValue As Byte = 0
         GetMpsseGpioLowByte(LowByteValue)
-        value = Convert.ToBoolean((CByte(LowByteValue And CByte(2 ^ bit)) >> CInt(bit)))
+        value = Convert.ToBoolean((LowByteValue And CByte(2 ^ bit)) >> bit)
     End Sub
 
     Public Sub GetPortDLowByteValue(ByRef value As Byte)
@@ -266,25 +266,25 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         If value Then
             ' The cached idle value is updated too, so later transfers and the CS and read masks
             ' keep this pin level.
-            FT_MPSSE_HIGH_BUS_IDLE_VALUE = CByte(CUInt(FT_MPSSE_HIGH_BUS_IDLE_VALUE) Or CUInt(CByte(2 ^ bit)))
+            FT_MPSSE_HIGH_BUS_IDLE_VALUE = FT_MPSSE_HIGH_BUS_IDLE_VALUE Or CByte(2 ^ bit)
         Else
-            FT_MPSSE_HIGH_BUS_IDLE_VALUE = CByte(CUInt(FT_MPSSE_HIGH_BUS_IDLE_VALUE) And CUInt(Not CByte(2 ^ bit)))
+            FT_MPSSE_HIGH_BUS_IDLE_VALUE = FT_MPSSE_HIGH_BUS_IDLE_VALUE And Not CByte(2 ^ bit)
         End If
         SetMpsseGpioHighByte(FT_MPSSE_HIGH_BUS_IDLE_VALUE, FT_MPSSE_HIGH_BUS_IDLE_DIR)
     End Sub
     Public Sub SetMpsseLowByteOutputsLow()
         ' Only the pins are driven low; the cached idle value is kept, so the next transfer's CS
         ' writes restore idle levels.
-        SetMpsseGpioLowByte(CByte(0), FT_MPSSE_LOW_BUS_IDLE_DIR)
+        SetMpsseGpioLowByte(0, FT_MPSSE_LOW_BUS_IDLE_DIR)
     End Sub
     Public Sub SetMpsseHighByteOutputsLow()
-        SetMpsseGpioHighByte(CByte(0), FT_MPSSE_HIGH_BUS_IDLE_DIR)
+        SetMpsseGpioHighByte(0, FT_MPSSE_HIGH_BUS_IDLE_DIR)
     End Sub
     Public Sub SetPortDLowByteBitValue(ByRef value As Boolean, ByRef bit As Byte)
         If value Then
-            FT_MPSSE_LOW_BUS_IDLE_VALUE = CByte(CUInt(FT_MPSSE_LOW_BUS_IDLE_VALUE) Or CUInt(CByte(2 ^ bit)))
+            FT_MPSSE_LOW_BUS_IDLE_VALUE = FT_MPSSE_LOW_BUS_IDLE_VALUE Or CByte(2 ^ bit)
         Else
-            FT_MPSSE_LOW_BUS_IDLE_VALUE = CByte(CUInt(FT_MPSSE_LOW_BUS_IDLE_VALUE) And CUInt(Not CByte(2 ^ bit)))
+            FT_MPSSE_LOW_BUS_IDLE_VALUE = FT_MPSSE_LOW_BUS_IDLE_VALUE And Not CByte(2 ^ bit)
         End If
         SetMpsseGpioLowByte(FT_MPSSE_LOW_BUS_IDLE_VALUE, FT_MPSSE_LOW_BUS_IDLE_DIR)
     End Sub
