@@ -286,18 +286,17 @@ Partial Public Class F61xx
 
         ' Read Back optionally every time the register is written
         ' to check and see that the write was done properly.
-        Dim WriteOffset As Integer = 0
+        Dim writeAttempt As Integer = 1
         Dim errorFlag As Boolean = False
         Dim readvalue As UInteger
 
-        WriteOffset = 1
         ' A single mismatch does not cause a rewrite. The write is repeated only after two
         ' readbacks in a row disagree.
         Do
             errorFlag = False
 
-            Me.IoInterface.WriteSpiBytes(writeBuf, CType(writeBuf.Length, UInteger), _
-                                         Me.chipSelect, True, 49)
+            Me.IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, _
+                                         Me.chipSelect, True, &H31)
             If Not Me.READBACK_EVERY_WRITE Then Exit Do
 
             readvalue = Me.ReadRegister(registerAddress)
@@ -315,13 +314,13 @@ Partial Public Class F61xx
                     Exit Do
                 End If
             End If
-            WriteOffset = WriteOffset + 1
-        Loop While WriteOffset <= 5
+            writeAttempt = writeAttempt + 1
+        Loop While writeAttempt <= 5
 
         If Me.READBACK_EVERY_WRITE Then
-            ' WriteOffset starts at 1 and only grows, so the outcome rests on errorFlag alone. It
+            ' writeAttempt starts at 1 and only grows, so the outcome rests on errorFlag alone. It
             ' is True only when both readbacks of the fifth attempt mismatched.
-            If WriteOffset > 0 Then
+            If writeAttempt > 0 Then
                 ' Error happened when writing to the current register... if we get 
                 ' into this error then the beamformer has not been initialized 
                 ' successfully
@@ -377,7 +376,7 @@ Partial Public Class F61xx
         ' Attempt to read the registers up to 5 times
         Do
             readError = False
-            readValue = Me.IoInterface.WriteSpiBytesWithReadback(readBuf, CType(readBuf.Length, UInteger), Me.chipSelect, _
+            readValue = Me.IoInterface.WriteSpiBytesWithReadback(readBuf, readBuf.Length, Me.chipSelect, _
                                                                  FtdiMpsseSpi.SpiReadMode.FOUR_WIRE, _
                                                                  FtdiMpsseSpi.SpiReadBufferBit.AC0, _
                                                                  1, _
@@ -449,7 +448,7 @@ Partial Public Class F61xx
             ' This overload makes only two attempts, against five for the single-register read.
             readError = False
             readValue = Me.IoInterface.WriteSpiBytesWithReadback(readBuf, _
-                                                                 CType(readBuf.Length, UInteger), _
+                                                                 readBuf.Length, _
                                                                  Me.chipSelect, _
                                                                  FtdiMpsseSpi.SpiReadMode.FOUR_WIRE, _
                                                                  FtdiMpsseSpi.SpiReadBufferBit.AC0, _
@@ -484,8 +483,7 @@ Partial Public Class F61xx
         For i = 3 To readValue.Length - 1 Step 2
             retIndex = retIndex + 1
             retValues(retIndex) = CUInt(readValue(i)) << 8 Or readValue(i + 1)
-            Dim valueToReport As UInteger = retValues(retIndex)
-            RaiseEvent RegisterRead(Me, registerAddress + retIndex, valueToReport)
+            RaiseEvent RegisterRead(Me, registerAddress + retIndex, retValues(retIndex))
         Next
         Return retValues
     End Function
@@ -537,15 +535,14 @@ Partial Public Class F61xx
             Me.ClockFrequencyMHz = Me.pvt_writeClockFrequencyMHz
         End If
 
-        Dim WriteOffset As Integer = 0
+        Dim writeAttempt As Integer = 1
         Dim errorFlag As Boolean
-        WriteOffset = 1
         ' Each attempt writes once and then reads back up to twice before writing again, so one
         ' call makes at most five writes and ten reads. After five failed attempts it throws, as
         ' the LutEntry overload does.
         Do
             errorFlag = False
-            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, 49)
+            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, &H31)
             ' only perform a readback if the readback property is "True"
             If Not Me.READBACK_EVERY_WRITE Then Exit Do
             ' Now read the lut back to make sure that the write passed
@@ -575,9 +572,9 @@ Partial Public Class F61xx
                     Exit Do
                 End If
             End If
-            WriteOffset = WriteOffset + 1
-        Loop While WriteOffset <= 5
-        If WriteOffset > 5 AndAlso errorFlag Then
+            writeAttempt = writeAttempt + 1
+        Loop While writeAttempt <= 5
+        If writeAttempt > 5 AndAlso errorFlag Then
             Throw New Exception(String.Format("F61xx.vb:  Readback error on lut address {0}.", lutAddress))
         End If
     End Sub
@@ -614,12 +611,11 @@ Partial Public Class F61xx
             Me.ClockFrequencyMHz = Me.pvt_writeClockFrequencyMHz
         End If
 
-        Dim WriteOffset As Integer = 0
+        Dim writeAttempt As Integer = 1
         Dim errorFlag As Boolean
-        WriteOffset = 1
         Do
             errorFlag = False
-            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, 49)
+            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, &H31)
             ' only perform a readback if the readback property is "True"
             If Not Me.READBACK_EVERY_WRITE Then Exit Do
             ' Now read the lut back to make sure that the write passed
@@ -650,12 +646,12 @@ Partial Public Class F61xx
                     Exit Do
                 End If
             End If
-            WriteOffset = WriteOffset + 1
-        Loop While WriteOffset <= 5
-        ' WriteOffset passes 5 only when the loop ran out of attempts. errorFlag then says whether
+            writeAttempt = writeAttempt + 1
+        Loop While writeAttempt <= 5
+        ' writeAttempt passes 5 only when the loop ran out of attempts. errorFlag then says whether
         ' the last attempt's second readback also mismatched. No RegisterWriteError event is
         ' raised here.
-        If WriteOffset > 5 Then
+        If writeAttempt > 5 Then
             ' Error happened when writing to the current register... if we get 
             ' into this error then the beamformer has not been initialized 
             ' successfully
@@ -683,8 +679,7 @@ Partial Public Class F61xx
 
         Dim writeBuf(3) As Byte
         ' global 0 | lutMode | lutChannel
-        Dim tempData As Byte = &H40I Or ((lutMode And &H1I) << 4) Or lutChannel And &HFI
-        writeBuf(0) = tempData
+        writeBuf(0) = &H40I Or ((lutMode And &H1I) << 4) Or lutChannel And &HFI
         ' lutAddress(6:0)
         writeBuf(1) = lutAddress And &H7FI
 
@@ -699,7 +694,7 @@ Partial Public Class F61xx
         End If
 
         ' This path never reads back, whatever READBACK_EVERY_WRITE says, and it raises no event.
-        IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, Me.chipSelect, True, 49)
+        IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, Me.chipSelect, True, &H31)
     End Sub
 
 #End Region
