@@ -414,22 +414,21 @@ Partial Public Class F61xx
         results.AddRange(write_PTAT_BIAS_CFG())
         results.AddRange(write_TEST_MUX())
         results.AddRange(write_TEST_CTRL())
-        Dim channelCount As Byte = 0
+        Dim channelStep As Byte = 0
         If pvt_device = F61XX_DEVICE.F6202 Then
-            channelCount = 2
+            channelStep = 2
         Else
-            channelCount = 1
+            channelStep = 1
         End If
         ' F6202 steps by 2, so only channels 1, 3, ..., 15 are written (8 channels). Every other
         ' variant writes all 16. The loop stops once CHx passes 16, at 17 for either step.
-        Dim channelSweep = channelCount
         Dim CHx As Byte = 1
         Do Until CHx > 16
             results.AddRange(write_CH_BIAS(CHx))
             results.AddRange(write_CH_CTRL(CHx))
             results.AddRange(write_CH_SET(CHx))
             results.AddRange(write_CH_SPARE(CHx))
-            CHx += channelSweep
+            CHx += channelStep
         Loop
         results.AddRange(write_LNA_IREF_1())
         results.AddRange(write_LNA_IREF_2())
