@@ -16,31 +16,31 @@ Partial Public Class F61xx
         ' Nothing here unless this method sets it.
         Me.defineDeviceStructures()
         ' Instantiate ioIntercace:
-        Dim desiredBestConfig As New IDTftdi.FTDI_BOARD_CONFIGURATION
+        Dim desiredIoConfig As New IDTftdi.FTDI_BOARD_CONFIGURATION
         ' The two configurations are identical except for FT_DESCRIPTION. That makes them the A
         ' and B interfaces of the same FT2232H part; keep every other field in step when editing
         ' one.
-        Dim desiredBeam2Config As New IDTftdi.FTDI_BOARD_CONFIGURATION
+        Dim desiredLevelShifterConfig As New IDTftdi.FTDI_BOARD_CONFIGURATION
         ' The FT2232H is a dual-channel device, which is why the same model appears in both
         ' configurations.
-        desiredBestConfig.FT_MODEL = FTD2XX.FTDI.FT_DEVICE.FT_DEVICE_2232H
-        desiredBestConfig.FT_DESCRIPTION = IDTftdi.FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_A
-        desiredBestConfig.FT_SPECIFY_SERIAL_NUMBER = False
+        desiredIoConfig.FT_MODEL = FTD2XX.FTDI.FT_DEVICE.FT_DEVICE_2232H
+        desiredIoConfig.FT_DESCRIPTION = IDTftdi.FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_A
+        desiredIoConfig.FT_SPECIFY_SERIAL_NUMBER = False
         ' Matching is done by product description only. Serial-number matching is switched off, so
         ' FT_DESIRED_SERIAL is left empty.
-        desiredBestConfig.FT_SPECIFY_PRODUCT_DESCRIPTION = True
-        desiredBestConfig.FT_DESIRED_SERIAL = ""
+        desiredIoConfig.FT_SPECIFY_PRODUCT_DESCRIPTION = True
+        desiredIoConfig.FT_DESIRED_SERIAL = ""
 
-        desiredBeam2Config.FT_MODEL = FTD2XX.FTDI.FT_DEVICE.FT_DEVICE_2232H
-        ' Channel B of the same part; everything else mirrors desiredBestConfig.
-        desiredBeam2Config.FT_DESCRIPTION = IDTftdi.FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_B
-        desiredBeam2Config.FT_SPECIFY_SERIAL_NUMBER = False
-        desiredBeam2Config.FT_SPECIFY_PRODUCT_DESCRIPTION = True
-        desiredBeam2Config.FT_DESIRED_SERIAL = ""
+        desiredLevelShifterConfig.FT_MODEL = FTD2XX.FTDI.FT_DEVICE.FT_DEVICE_2232H
+        ' Channel B of the same part; everything else mirrors desiredIoConfig.
+        desiredLevelShifterConfig.FT_DESCRIPTION = IDTftdi.FT_ZALNORIA_DESCRIPTION.DUAL_RS232_HS_B
+        desiredLevelShifterConfig.FT_SPECIFY_SERIAL_NUMBER = False
+        desiredLevelShifterConfig.FT_SPECIFY_PRODUCT_DESCRIPTION = True
+        desiredLevelShifterConfig.FT_DESIRED_SERIAL = ""
 
         ' Both configurations are passed together, so channel A and channel B are requested in a
         ' single call.
-        InstantiateIoInterface(desiredBestConfig, desiredBeam2Config)
+        InstantiateIoInterface(desiredIoConfig, desiredLevelShifterConfig)
         ' Defaults are applied last, after the interface has been requested, so SetDefaultValue
         ' sees the interface in whatever state InstantiateIoInterface left it.
         Me.SetDefaultValue()
