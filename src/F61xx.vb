@@ -843,15 +843,6 @@ Partial Public Class F61xx
         .DEVICE_TYPE = F61XX_DEVICE.F6121
         }
 
-        Me.DEVICES(F61XX_DEVICE.F6121) = New DeviceOptions With {
-.MASK_VER = 1,
-.CHIP_ID = 1,
-.TX_RX_TRX = 1,
-.NUM_CHANNELS = 0,
-.MODE = 1,
-.FREQ_BAND = 1,
-.DEVICE_TYPE = F61XX_DEVICE.F6121
-}
         ' F6122, F6212 and F6222 hold identical MASK_VER, CHIP_ID, TX_RX_TRX, NUM_CHANNELS, MODE
         ' and FREQ_BAND values. Only DEVICE_TYPE tells them apart, so a match on the other fields
         ' alone cannot choose between these three.
