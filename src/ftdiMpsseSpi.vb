@@ -295,7 +295,6 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         Dim csActiveValue As Byte
         Dim csInactiveValue As Byte
         Dim transmitBuffer() As Byte
-        Dim receivedBytes(CInt(lengthToSend - 1)) As Byte
         Dim i As Integer
         Dim leftover As Integer
         Dim lengthToRead As UInt32
@@ -305,8 +304,8 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ' value itself is used as the inactive state. With the default &HF8 and Cs1 (&H10), active
         ' is &HE8 and inactive &HF8. The chosen pin's idle bit must be set for CS to rise at the
         ' end.
-        csActiveValue = CByte(FT_MPSSE_LOW_BUS_IDLE_VALUE And Not csPinValue)
-        csInactiveValue = CByte(FT_MPSSE_LOW_BUS_IDLE_VALUE)
+        csActiveValue = FT_MPSSE_LOW_BUS_IDLE_VALUE And Not csPinValue
+        csInactiveValue = FT_MPSSE_LOW_BUS_IDLE_VALUE
 
         'Assert chip select and put command for writing byte, send lengthToSend, and then send the data bytes.
         'Set Chip select active low for a few commands then set it back high for at least 150 nsec
@@ -375,11 +374,11 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ' Bytes left from an earlier call are flushed so the count checks below only see this
         ' transfer's echo. A flush that leaves data behind throws.
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead > CUInt(0) Then
+        If lengthToRead > 0 Then
             FlushBuffer()
             lengthToRead = 0
             GetNumberRxBytesAvailable(lengthToRead)
-            If lengthToRead <> CUInt(0) Then
+            If lengthToRead <> 0 Then
                 Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
             End If
         End If
@@ -387,7 +386,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ' that differs from lengthToSend resends the whole frame, CS sequence included. Any other
         ' mismatch, or a short count after the third attempt, throws.
         For leftover = 1 To 3
-            WriteBytes(transmitBuffer, CUInt(transmitBuffer.Length))
+            WriteBytes(transmitBuffer, transmitBuffer.Length)
             For i = 1 To 10
                 lengthToRead = 0
                 GetNumberRxBytesAvailable(lengthToRead)
@@ -396,7 +395,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 Thread.Sleep(2)
             Next
             If lengthToRead = lengthToSend Then Exit For
-            If Not (lengthToRead < CUInt(3) And lengthToRead <> lengthToSend) Then
+            If Not (lengthToRead < 3 And lengthToRead <> lengthToSend) Then
                 Throw New Exception("ftdiMpsse.vb Bytes in queue does not match desired read length.")
             End If
         Next
@@ -409,12 +408,12 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
         ' Anything beyond the echo is flushed, and a non-empty queue afterwards throws.
-        If lengthToRead > CUInt(0) Then
+        If lengthToRead > 0 Then
             FlushBuffer()
         End If
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead <> CUInt(0) Then
+        If lengthToRead <> 0 Then
             Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
         End If
     End Sub
@@ -427,14 +426,13 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         Dim csActiveValue As Byte
         Dim csInactiveValue As Byte
         Dim transmitBuffer() As Byte
-        Dim receivedBytes(CInt(lengthToSend - 1)) As Byte
         Dim i As Integer
         Dim leftover As Integer
         Dim lengthToRead As UInt32
 
         csPinValue = CByte(chipSelectPin)
-        csActiveValue = CByte(FT_MPSSE_LOW_BUS_IDLE_VALUE And Not csPinValue)
-        csInactiveValue = CByte(FT_MPSSE_LOW_BUS_IDLE_VALUE)
+        csActiveValue = FT_MPSSE_LOW_BUS_IDLE_VALUE And Not csPinValue
+        csInactiveValue = FT_MPSSE_LOW_BUS_IDLE_VALUE
 
         'Assert chip select and put command for writing byte, send lengthToSend, and then send the data bytes.
         'Set Chip select active low for a few commands then set it back high for at least 150 nsec
@@ -461,7 +459,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
             i += 1
             ' Length byte 0 is count minus one, so each command clocks a single bit taken from
             ' bitArray(leftover).
-            transmitBuffer(i) = CByte(0 And &HFF)
+            transmitBuffer(i) = 0
             i += 1
             transmitBuffer(i) = bitArray(leftover)
             i += 1
@@ -488,15 +486,15 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         'If the RX buffer has characters in it, read them out.
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead > CUInt(0) Then
+        If lengthToRead > 0 Then
             FlushBuffer()
             lengthToRead = 0
             GetNumberRxBytesAvailable(lengthToRead)
-            If lengthToRead <> CUInt(0) Then
+            If lengthToRead <> 0 Then
                 Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
             End If
         End If
-        WriteBytes(transmitBuffer, CUInt(transmitBuffer.Length))
+        WriteBytes(transmitBuffer, transmitBuffer.Length)
         ' Busy-polls up to 10000 times with no sleep and no resend, unlike the byte path. A short
         ' count after the loop throws.
         For i = 1 To 10000
@@ -511,12 +509,12 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ReadData(lengthToSend)
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead > CUInt(0) Then
+        If lengthToRead > 0 Then
             FlushBuffer()
         End If
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead <> CUInt(0) Then
+        If lengthToRead <> 0 Then
             Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
         End If
     End Sub
@@ -544,26 +542,26 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
 
         recvdLength = 0
         GetNumberRxBytesAvailable(recvdLength)
-        If recvdLength > CUInt(0) Then
+        If recvdLength > 0 Then
             FlushBuffer()
-            recvdLength = CUInt(0)
+            recvdLength = 0
             GetNumberRxBytesAvailable(recvdLength)
-            If recvdLength <> CUInt(0) Then
+            If recvdLength <> 0 Then
                 Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
             End If
         End If
-        WriteBytes(transmitBuffer, CUInt(transmitBuffer.Length))
+        WriteBytes(transmitBuffer, transmitBuffer.Length)
         ' SET_BITS_LOW returns no data, so the queue is normally empty here. Anything present is
         ' flushed, and a leftover throws.
         Thread.Sleep(0)
-        recvdLength = CUInt(0)
+        recvdLength = 0
         GetNumberRxBytesAvailable(recvdLength)
-        If recvdLength > CUInt(0) Then
+        If recvdLength > 0 Then
             FlushBuffer()
         End If
-        recvdLength = CUInt(0)
+        recvdLength = 0
         GetNumberRxBytesAvailable(recvdLength)
-        If recvdLength <> CUInt(0) Then
+        If recvdLength <> 0 Then
             Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
         End If
 
@@ -721,7 +719,6 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         End If
 
         Dim transmitBuffer(CInt(transmitBufferLength - 1)) As Byte
-        Dim receivedBytes(CInt(lengthToSend - 1)) As Byte
         i = 0
         For leftover = 1 To CHIP_SELECT_LOW_REPEAT_COUNT
             transmitBuffer(i) = csCmd
@@ -816,15 +813,15 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         'If the RX buffer has characters in it, read them out.
         lengthToRead = 0
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead > CUInt(0) Then
+        If lengthToRead > 0 Then
             FlushBuffer()
         End If
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead <> CUInt(0) Then
+        If lengthToRead <> 0 Then
             Throw New Exception("ftdiMpsseSpi.vb Bytes left in Rx buffer after buffer flush.")
         End If
         For leftover = 1 To 3
-            WriteBytes(transmitBuffer, CUInt(transmitBuffer.Length))
+            WriteBytes(transmitBuffer, transmitBuffer.Length)
             For i = 1 To 10
                 lengthToRead = 0
                 GetNumberRxBytesAvailable(lengthToRead)
@@ -833,7 +830,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 Thread.Sleep(2)
             Next
             If lengthToRead = lengthToSend Then Exit For
-            If Not (lengthToRead < CUInt(3) And lengthToRead <> lengthToSend) Then
+            If Not (lengthToRead < 3 And lengthToRead <> lengthToSend) Then
                 Throw New Exception("ftdiMpsse.vb Bytes in queue does not match desired read length.")
             End If
         Next
@@ -845,7 +842,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ' 1 to 3 after the buffer is enabled.
         readArray = ReadData(lengthToSend)
         GetNumberRxBytesAvailable(lengthToRead)
-        If lengthToRead > CUInt(0) Then
+        If lengthToRead > 0 Then
             FlushBuffer()
         End If
 
