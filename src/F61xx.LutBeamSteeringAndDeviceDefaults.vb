@@ -31,7 +31,7 @@ Partial Public Class F61xx
                 ClockFrequencyMHz = pvt_writeClockFrequencyMHz
             End If
 
-            IoInterface.WriteSpiBytes(writeBytes, numBytes, chipSelect, True, &H31)
+            IoInterface.WriteSpiBytes(writeBytes, numBytes, chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
         End If
     End Sub
 
@@ -54,7 +54,7 @@ Partial Public Class F61xx
                 ClockFrequencyMHz = pvt_writeClockFrequencyMHz
             End If
 
-            IoInterface.WriteSpiBytes(writeBytes, numBytes, chipSelect, True, &H31)
+            IoInterface.WriteSpiBytes(writeBytes, numBytes, chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
         End If
     End Sub
 
@@ -81,7 +81,7 @@ Partial Public Class F61xx
                 ClockFrequencyMHz = pvt_writeClockFrequencyMHz
             End If
 
-            IoInterface.WriteSpiBytes(writeBytes, numBytes, chipSelect, True, &H31)
+            IoInterface.WriteSpiBytes(writeBytes, numBytes, chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
         End If
     End Sub
 
@@ -99,7 +99,7 @@ Partial Public Class F61xx
                 ClockFrequencyMHz = pvt_writeClockFrequencyMHz
             End If
 
-            IoInterface.WriteSpiBits(writeBytes, numBytes, chipSelect, True, &H33)
+            IoInterface.WriteSpiBits(writeBytes, numBytes, chipSelect, True, IDTftdi.FT_MPSSE_WR_BITS_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
         End If
     End Sub
 

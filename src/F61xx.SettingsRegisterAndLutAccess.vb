@@ -296,7 +296,7 @@ Partial Public Class F61xx
             errorFlag = False
 
             Me.IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, _
-                                         Me.chipSelect, True, &H31)
+                                         Me.chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
             If Not Me.READBACK_EVERY_WRITE Then Exit Do
 
             readvalue = Me.ReadRegister(registerAddress)
@@ -542,7 +542,7 @@ Partial Public Class F61xx
         ' the LutEntry overload does.
         Do
             errorFlag = False
-            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, &H31)
+            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
             ' only perform a readback if the readback property is "True"
             If Not Me.READBACK_EVERY_WRITE Then Exit Do
             ' Now read the lut back to make sure that the write passed
@@ -615,7 +615,7 @@ Partial Public Class F61xx
         Dim errorFlag As Boolean
         Do
             errorFlag = False
-            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, &H31)
+            IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
             ' only perform a readback if the readback property is "True"
             If Not Me.READBACK_EVERY_WRITE Then Exit Do
             ' Now read the lut back to make sure that the write passed
@@ -694,7 +694,7 @@ Partial Public Class F61xx
         End If
 
         ' This path never reads back, whatever READBACK_EVERY_WRITE says, and it raises no event.
-        IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, Me.chipSelect, True, &H31)
+        IoInterface.WriteSpiBytes(writeBuf, writeBuf.Length, Me.chipSelect, True, IDTftdi.FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
     End Sub
 
 #End Region

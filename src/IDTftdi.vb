@@ -517,7 +517,7 @@ Public Class IDTftdi
 
         ' Purge mask 3 clears both the receive and transmit queues (1 Or 2), so any unread reply
         ' is lost before this write.
-        ftStatus = Purge(3)    'clear the in & out buffer
+        ftStatus = Purge(FT_PURGE_ALL)    'clear the in & out buffer
         If ftStatus <> FT.FT_STATUS.FT_OK Then
             Throw New Exception("IDTftdi.vb Call to FTD2XX_NET.Purge returned error " & ftStatus.ToString())
         End If

@@ -181,21 +181,21 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         FlushBuffer()
         ' The flush above clears stale bytes so the two-byte replies line up with the probes.
         Dim tx8(0) As Byte
-        tx8(0) = &HA
+        tx8(0) = FT_MPSSE_TEST_FAILCODE
         recvdLength = 2
         ReDim receiveByteBuffer(recvdLength - 1)
         'Send a bad command
-        SendMpsseCommand(&HA, tx8, recvdLength, receiveByteBuffer)
+        SendMpsseCommand(FT_MPSSE_TEST_FAILCODE, tx8, recvdLength, receiveByteBuffer)
         ' A synchronized engine answers an unknown opcode with &HFA followed by that opcode, so
         ' both probes throw when either reply byte differs.
-        If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> &HFA OrElse receiveByteBuffer(1) <> &HA) Then
+        If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> FT_MPSSE_FAILCODE OrElse receiveByteBuffer(1) <> FT_MPSSE_TEST_FAILCODE) Then
             Throw New Exception("ftdiMpsseSpi.vb Error intializing MPSSE engine.")
         End If
         recvdLength = 2
-        tx8(0) = &HAB
+        tx8(0) = FT_MPSSE_TEST_FAILCODE2
         'Send a bad command
-        SendMpsseCommand(&HAB, tx8, recvdLength, receiveByteBuffer)
-        If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> &HFA OrElse receiveByteBuffer(1) <> &HAB) Then
+        SendMpsseCommand(FT_MPSSE_TEST_FAILCODE2, tx8, recvdLength, receiveByteBuffer)
+        If receiveByteBuffer.Length = 2 AndAlso (receiveByteBuffer(0) <> FT_MPSSE_FAILCODE OrElse receiveByteBuffer(1) <> FT_MPSSE_TEST_FAILCODE2) Then
             Throw New Exception("ftdiMpsseSpi.vb Error intializing MPSSE engine.")
         End If
 
@@ -239,7 +239,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         tx(0) = CByte(clockDivisorValue And &HFF)
         tx(1) = CByte(clockDivisorValue >> 8)
         'Send a command to set the SPI clock
-        SendMpsseCommand(&H86, tx, recvdLength, receiveByteBuffer)
+        SendMpsseCommand(FT_MPSSE_CLOCK_DIVIDER_COMMAND, tx, recvdLength, receiveByteBuffer)
     End Sub
 
     Public Sub GetPortCHighBitValue(ByRef value As Boolean, ByRef bit As Byte)
@@ -290,7 +290,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
     End Sub
 
 
-    Public Sub WriteSpiBytes(ByRef byteArray() As Byte, ByRef lengthToSend As UInt32, ByRef chipSelectPin As ChipSelect, ByVal Optional writeEndChipSelect As Boolean = True, ByVal Optional mpsseDataCmd As Byte = &H31)
+    Public Sub WriteSpiBytes(ByRef byteArray() As Byte, ByRef lengthToSend As UInt32, ByRef chipSelectPin As ChipSelect, ByVal Optional writeEndChipSelect As Boolean = True, ByVal Optional mpsseDataCmd As Byte = FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
         Dim csPinValue As Byte
         Dim csActiveValue As Byte
         Dim csInactiveValue As Byte
@@ -421,7 +421,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
     ''' Uses the same framing as WriteSpiBytes, but each bitArray entry gets its own 3-byte bit
     ''' command, and one read byte is expected per entry.
     ''' </summary>
-    Public Sub WriteSpiBits(ByRef bitArray() As Byte, ByRef lengthToSend As UInt32, ByRef chipSelectPin As ChipSelect, ByVal Optional writeEndChipSelect As Boolean = True, ByVal Optional mpsseDataCmd As Byte = &H33)
+    Public Sub WriteSpiBits(ByRef bitArray() As Byte, ByRef lengthToSend As UInt32, ByRef chipSelectPin As ChipSelect, ByVal Optional writeEndChipSelect As Boolean = True, ByVal Optional mpsseDataCmd As Byte = FT_MPSSE_WR_BITS_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST)
         Dim csPinValue As Byte
         Dim csActiveValue As Byte
         Dim csInactiveValue As Byte
@@ -731,7 +731,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         If spiReadMode = SpiReadMode.FOUR_WIRE Then
             'The following bytes are written back on the same clock edge as the write occured.
             'Message Command MSB DI size  MSB DI date n
-            transmitBuffer(i) = &H31
+            transmitBuffer(i) = FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST
             i += 1
             transmitBuffer(i) = CByte((lengthToSend - 1) And &HFF&)
             i += 1
@@ -743,7 +743,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
         ElseIf spiReadMode = SpiReadMode.THREE_WIRE_TO_FOUR_WITH_BUFFER Then
             'The following bytes are written back on the same clock edge as the write occured.
             'Message Command MSB DI size  MSB DI date n
-            transmitBuffer(i) = &H31
+            transmitBuffer(i) = FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST
             i += 1
             transmitBuffer(i) = CByte((spiWriteLength - 1) And &HFF)
             i += 1
@@ -762,7 +762,7 @@ Public Class FtdiMpsseSpi : Inherits IDTftdi
                 i += 1
             Next
             'AC bus Byte write just the number of bytes after the write bits sent.
-            transmitBuffer(i) = &H31
+            transmitBuffer(i) = FT_MPSSE_WR_BYTES_CMD_FALLING_CLOCK_EDGE_WITH_READ_MSB_FIRST
             i += 1
             transmitBuffer(i) = CByte(((lengthToSend - spiWriteLength) - 1) And &HFF&)
             i += 1
