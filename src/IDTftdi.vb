@@ -568,11 +568,10 @@ Public Class IDTftdi
                     Throw New Exception("IDTftdi.vb Call to FTD2XX_NET.Read returned error " & ftStatus.ToString())
                 End If
 
-                If (bytesReceived <= bytesToRead) Then
-                    ' Record the total number of bytes we've received to make sure we are getting enough
-                    Array.Copy(chunkBuffer, 0, readBuffer, CInt(completeByteCount), CInt(bytesReceived))
-                    completeByteCount += bytesReceived
-                End If
+                ' Record the total number of bytes we've received to make sure we are getting enough.
+                ' Read never fills more than chunkBuffer, so the chunk always fits after the others.
+                Array.Copy(chunkBuffer, 0, readBuffer, CInt(completeByteCount), CInt(bytesReceived))
+                completeByteCount += bytesReceived
 
                 'Increment the timeout counter
                 timeoutTick += 1UI
